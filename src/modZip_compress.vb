@@ -1,0 +1,300 @@
+Module modZip_compress
+    Public zip_compress_Timer As Timer
+    Public zipping_Flg As Boolean
+    Public Yoyaku_Dir_FilePath_List() As String
+
+    ''' <summary>
+    ''' Progress count written by the worker and read by the form.
+    ''' </summary>
+    Dim Sinko_Flg As Integer = 0
+    Private FileAry As ArrayList = Nothing
+
+    Public desktop_path As String = System.Environment.GetFolderPath(
+        System.Environment.SpecialFolder.DesktopDirectory)
+
+    Public Sub Do_zip_compress_Timer_Tick_Sub()
+
+        Try
+            ' The timer is disposed so this work starts only once per tick.
+            zip_compress_Timer.Enabled = False
+            zip_compress_Timer.Dispose()
+            zip_compress_Timer = Nothing
+
+            ' A second run while zipping goes straight to cleanup.
+            If zipping_Flg = True Then
+                GoTo CatchErr
+            End If
+
+            zipping_Flg = True
+
+            Try
+
+                Sinko_Flg = 0
+
+                Dim tre1 As New Threading.Thread(AddressOf zip_compress)
+                tre1.IsBackground = True
+                tre1.Start()
+
+                ' Gives the worker time to build FileAry, which the label reads.
+                System.Threading.Thread.Sleep(500)
+
+                Do
+                    System.Threading.Thread.Sleep(50)
+
+                    Form2.Label2.Text = "zip中 " + Sinko_Flg.ToString + "/" + FileAry.Count.ToString
+                    ' Keeps the form responsive while this thread waits for the worker.
+                    System.Windows.Forms.Application.DoEvents()
+                Loop Until tre1.IsAlive = False
+
+                If tre1.IsAlive = True Then
+                    tre1.Abort()
+                End If
+
+                If tre1 IsNot Nothing Then
+                    tre1 = Nothing
+                End If
+
+                Form2.Label2.Text = "圧縮終了 " & FileAry.Count & "個zipしました"
+
+                Dim Zipped_Comm_Path As String = IO.Path.Combine(
+                回線監視ini.App_Path, "Zipped.wav")
+                If System.IO.File.Exists(Zipped_Comm_Path) = True Then
+
+                    Try
+                        Dim sp As New System.Media.SoundPlayer(Zipped_Comm_Path)
+                        If sp IsNot Nothing Then
+                            sp.Play()
+                        End If
+                        ' Skips the built-in sound when Zipped.wav played.
+                        GoTo JumpHere
+
+                    Catch ex As Exception
+
+                    End Try
+                End If
+
+                ' Fallback sound when Zipped.wav is missing or cannot play.
+                modネットワーク使用中のEXE情報の羅列.Sound_Play_Thread("zip")
+JumpHere:
+                System.Windows.Forms.Application.DoEvents()
+
+                System.Threading.Thread.Sleep(1500)
+
+            Catch ex As Exception
+            End Try
+
+            GoTo CloseProc
+
+        Catch exZ As Exception
+            MessageBox.Show("圧縮エラーです" + System.Environment.NewLine + exZ.Message,
+                            "エラーです",
+                            MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+CatchErr:
+CloseProc:
+
+        ' Cleanup runs on every path and re-enables the form for the next run.
+        Yoyaku_Dir_FilePath_List = Nothing
+
+        FileAry.Clear()
+        FileAry = Nothing
+
+        zipping_Flg = False
+        Form2.Enabled = True
+
+        Form2.ContextMenuStrip1.Enabled = True
+        Form2.Label2.Text = "起動中です。"
+        Contact_Stop_Flg = 0
+        Form2.Timer1.Enabled = True
+
+    End Sub
+
+    Private Function BaseDirName_Get(DirName As String) As String
+        Dim sNeme As String = DirName
+        Dim sAns As String
+        Dim s As String
+        Dim sDirNeme As String
+        If DirName = "" Then
+            Return ":"
+        End If
+        ' Shrinks DirName toward a prefix shared with the collected paths, one folder per
+        ' mismatching path. With C:\a\b and C:\a\c\y.txt it becomes C:\a. An empty result returns
+        ' the marker ":".
+        For Each s In FileAry
+            For k As Integer = 1 To sNeme.Length - 1
+                If s.Substring(0, k) <> sNeme.Substring(0, k) Then
+                    sDirNeme = System.IO.Path.GetDirectoryName(sNeme)
+                    sNeme = sDirNeme
+                    Exit For
+                End If
+            Next
+        Next
+
+        sAns = sNeme
+        If sAns = "" Then
+            Return ":"
+        Else
+            Return sAns
+        End If
+    End Function
+
+    Private Sub FileAry_Set(File_DirName)
+        ' Any path containing the folder above the system folder, or above ApplicationData, is
+        ' skipped, as are System Volume Information and $RECYCLE.BIN.
+        If File_DirName.IndexOf(IO.Directory.GetParent(Environment.GetFolderPath(
+                Environment.SpecialFolder.System)).ToString) < 0 Then
+            If File_DirName.IndexOf(IO.Directory.GetParent(Environment.GetFolderPath(
+                Environment.SpecialFolder.ApplicationData)).ToString) < 0 Then
+                If File_DirName.IndexOf("System Volume Information") < 0 Then
+                    If File_DirName.IndexOf("$RECYCLE.BIN") < 0 Then
+
+                        If IO.Directory.Exists(File_DirName) = True Then
+                            If IO.Directory.GetDirectories(File_DirName).Count = 0 AndAlso
+                        IO.Directory.GetFiles(File_DirName).Count = 0 Then
+                                ' An empty folder is stored with a trailing "\", so it becomes a
+                                ' folder entry in the zip.
+                                FileAry.Add(File_DirName & "\")
+                            Else
+                                FileAry.AddRange(IO.Directory.GetFiles(File_DirName))
+                                For Each s As String In IO.Directory.GetDirectories(File_DirName)
+                                    FileAry_Set(s)
+                                Next
+                            End If
+                        ElseIf IO.File.Exists(File_DirName) = True Then
+                            FileAry.Add(File_DirName)
+                        End If
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub zip_compress()
+
+        Dim Preface As String = FileNeme_Shift_JIS_Check(
+            System.IO.Path.GetFileNameWithoutExtension(Yoyaku_Dir_FilePath_List(0)))
+
+
+        If Preface = "" Then
+            Preface = "新しいzipファイル"
+        End If
+
+        Dim zipfileName As String = Preface + ".zip"
+        If System.IO.Directory.Exists(zip_Output_Path) = False Then
+            zip_Output_Path = desktop_path
+        End If
+
+        Dim zipfilePath As String = IO.Path.Combine(zip_Output_Path, zipfileName)
+
+        Dim ik As Integer = 0
+        ' Avoids overwriting: if report.zip exists, report[0].zip is tried, then report[1].zip.
+        Do While System.IO.File.Exists(zipfilePath)
+            zipfilePath = IO.Path.Combine(zip_Output_Path, zipfileName.Replace(".zip", "") + "[" + ik.ToString + "].zip")
+            ik += 1
+        Loop
+
+        Try
+
+            If FileAry IsNot Nothing Then
+                FileAry.Clear()
+            End If
+
+            FileAry = Nothing
+            FileAry = New ArrayList
+
+            For Each s In Yoyaku_Dir_FilePath_List
+                FileAry_Set(s)
+            Next
+
+        Catch exA As Exception
+
+            ' If collecting files fails, no zip is written.
+            Exit Sub
+        End Try
+
+        Dim BaseDirName As String = BaseDirName_Get(System.IO.Path.GetDirectoryName(Yoyaku_Dir_FilePath_List(0)))
+        ' The trailing "\" lets the Replace strip the separator too, leaving relative entry names.
+        If BaseDirName.EndsWith("\") = False Then
+            ' The ":" marker gets no separator, so the Replace below only drops the drive colon:
+            ' C:\a\x.txt becomes C\a\x.txt.
+            If BaseDirName <> ":" Then
+                BaseDirName &= "\"
+            End If
+        End If
+        Using zipFile As IO.Stream = System.IO.File.Create(zipfilePath)
+            Using archive As New System.IO.Compression.ZipArchive(
+                zipFile, System.IO.Compression.ZipArchiveMode.Create, False,
+                System.Text.Encoding.GetEncoding("shift_jis"))
+
+                Dim entry As System.IO.Compression.ZipArchiveEntry = Nothing
+                For Each file As String In FileAry
+                    ' A file that fails is skipped, but the counter still advances so progress
+                    ' reaches the total.
+                    Try
+                        Dim entryName As String = file
+                        entryName = entryName.Replace(BaseDirName, "")
+                        If entryName.IndexOf("\\") > 0 Then
+                            entryName = entryName.Replace("\\", "")
+                        End If
+
+                        entryName = FileNeme_Shift_JIS_Check(entryName)
+
+                        If chkOptimal_Checked_Flg = 1 Then
+                            entry = archive.CreateEntry(entryName,
+                                                        System.IO.Compression.CompressionLevel.Optimal)
+                        Else
+                            entry = archive.CreateEntry(entryName,
+                                                        System.IO.Compression.CompressionLevel.Fastest)
+                        End If
+                        entry.LastWriteTime =
+                                    System.IO.File.GetLastWriteTime(file)
+
+                        Using reader As IO.Stream = IO.File.OpenRead(file),
+                                    writer As IO.Stream = entry.Open()
+                            reader.CopyTo(writer)
+                        End Using
+
+                        entry = Nothing
+                    Catch ex As Exception
+
+                    End Try
+
+                    Sinko_Flg += 1
+                    ' Stops writing once the form is closed.
+                    If Form2.IsDisposed = True Then
+                        Exit Sub
+                    End If
+                Next
+            End Using
+        End Using
+    End Sub
+
+    Private Function FileNeme_Shift_JIS_Check(Motono_FileName) As String
+        ' Round-trips the name through code page 932, so characters Shift_JIS cannot hold come
+        ' back replaced; "?" is an invalid file-name character, so the loop below turns those into
+        ' "_".
+        Dim shiftjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+        Dim bytes As Byte() = shiftjis.GetBytes(Motono_FileName)
+        'テキスト変数をShift_JISに変換します
+        Motono_FileName = System.Text.Encoding.GetEncoding(932).GetString(bytes)
+
+        Dim InvalidChars() As Char = IO.Path.GetInvalidFileNameChars()
+        For Each c As Char In InvalidChars
+            ' Backslash and slash are kept because they separate folders inside the entry name.
+            If c = "\"c OrElse c = "/"c Then
+                Continue For
+            End If
+
+            If Motono_FileName.IndexOf(c) >= 0 Then
+                Motono_FileName = Motono_FileName.Replace(c, "_")
+            End If
+        Next
+
+        FileNeme_Shift_JIS_Check = CType(Motono_FileName, String)
+
+
+
+    End Function
+
+End Module
