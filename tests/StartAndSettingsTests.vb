@@ -1,0 +1,84 @@
+Imports System.Drawing
+Imports ネット回線速度監視ガジェット.My
+
+''' <summary>起動と設定（回線監視.ini）</summary>
+Public Class StartAndSettingsTests
+    Private ReadOnly IniPath As String = Path.Combine(AppDir, "回線監視.ini")
+
+    <Fact>
+    Public Sub 初回起動で既定値の回線監視iniが作られ_閉じると位置とサイズが保存される()
+        File.Delete(IniPath)
+        UI.Run(Sub()
+                   Dim f = MyProject.Forms.Form2
+                   f.Show()
+                   Assert.True(File.Exists(IniPath))
+                   Assert.NotEqual("起動エラー", f.Label2.Text)
+                   Assert.True(f.Label2.Visible)
+                   Assert.Equal(100, f.Left)
+                   Display_Size_Flg = 1
+                   f.Left = 345
+                   f.Close()
+               End Sub)
+        Dim ini = File.ReadAllText(IniPath)
+        Assert.Contains("WaitSeconds=120", ini)
+        Assert.Contains("MinimumSpeed=3", ini)
+        Assert.Contains("Display_Size_Flg=1", ini)
+        Assert.Contains("Prog_Left=345", ini)
+    End Sub
+
+    <Fact>
+    Public Sub 保存した設定を読み戻すと同じ値になる()
+        UI.Run(Sub()
+                   App_Path = AppDir
+                   MyProject.Forms.Form2.Left = 321
+                   HWND_TOPMOST_Flg = 2
+                   Display_Size_Flg = 1
+                   Display_Mode_Flg = 5
+                   Custom_Gazou_Path(1) = "/tmp/画像.png"
+                   Bar_Haikei_Color = Color.FromArgb(255, 1, 2, 3)
+                   MinimumSpeed = 50
+                   pc_shutdown_Flg = 1
+                   Open_FileName = "/tmp/回線 停止.sh"
+                   NewNetConnection_Display_Time = 3000
+                   INI_Save_Load(True)
+
+                   HWND_TOPMOST_Flg = 0 : Display_Size_Flg = 0 : Display_Mode_Flg = 0
+                   Custom_Gazou_Path(1) = "" : Bar_Haikei_Color = Color.Red : MinimumSpeed = 3
+                   pc_shutdown_Flg = 0 : Open_FileName = "" : NewNetConnection_Display_Time = 2000
+                   INI_Save_Load(False)
+
+                   Assert.Equal(321, Prog_Left)
+                   Assert.Equal(2, HWND_TOPMOST_Flg)
+                   Assert.Equal(1, Display_Size_Flg)
+                   Assert.Equal(5, Display_Mode_Flg)
+                   Assert.Equal("/tmp/画像.png", Custom_Gazou_Path(1))
+                   Assert.Equal(Color.FromArgb(255, 1, 2, 3).ToArgb, Bar_Haikei_Color.ToArgb)
+                   Assert.Equal(50, MinimumSpeed)
+                   Assert.Equal(1, pc_shutdown_Flg)
+                   Assert.Equal("/tmp/回線 停止.sh", Open_FileName)
+                   Assert.Equal(3000, NewNetConnection_Display_Time)
+                   MyProject.Forms.Form2.Dispose()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Byteの範囲外の値があると全設定が既定値に戻る()
+        UI.Run(Sub()
+                   App_Path = AppDir
+                   MinimumSpeed = 50
+                   WaitSeconds = 600
+                   HWND_TOPMOST_Flg = 2
+                   INI_Save_Load(True)
+                   File.WriteAllText(IniPath, File.ReadAllText(IniPath).Replace("HWND_TOPMOST_Flg=2", "HWND_TOPMOST_Flg=300"))
+
+                   INI_Save_Load(False)
+
+                   Assert.Equal(0, HWND_TOPMOST_Flg)
+                   Assert.Equal(3, MinimumSpeed)
+                   Assert.Equal(120, WaitSeconds)
+                   Assert.Equal(100, Prog_Left)
+                   Assert.Contains("HWND_TOPMOST_Flg=0", File.ReadAllText(IniPath))
+                   MyProject.Forms.Form2.Dispose()
+               End Sub)
+    End Sub
+End Class
