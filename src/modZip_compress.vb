@@ -140,21 +140,21 @@ CloseProc:
     End Function
 
     Private Sub FileAry_Set(File_DirName)
-        ' Any path containing the folder above the system folder, or above ApplicationData, is
-        ' skipped, as are System Volume Information and $RECYCLE.BIN.
-        If File_DirName.IndexOf(IO.Directory.GetParent(Environment.GetFolderPath(
+        ' Any path containing the folder above the system folder (when that folder is known), or
+        ' above LocalApplicationData, is skipped, as are System Volume Information and $RECYCLE.BIN.
+        If Environment.GetFolderPath(Environment.SpecialFolder.System) = "" OrElse File_DirName.IndexOf(IO.Directory.GetParent(Environment.GetFolderPath(
                 Environment.SpecialFolder.System)).ToString) < 0 Then
             If File_DirName.IndexOf(IO.Directory.GetParent(Environment.GetFolderPath(
-                Environment.SpecialFolder.ApplicationData)).ToString) < 0 Then
+                Environment.SpecialFolder.LocalApplicationData)).ToString) < 0 Then
                 If File_DirName.IndexOf("System Volume Information") < 0 Then
                     If File_DirName.IndexOf("$RECYCLE.BIN") < 0 Then
 
                         If IO.Directory.Exists(File_DirName) = True Then
                             If IO.Directory.GetDirectories(File_DirName).Count = 0 AndAlso
                         IO.Directory.GetFiles(File_DirName).Count = 0 Then
-                                ' An empty folder is stored with a trailing "\", so it becomes a
-                                ' folder entry in the zip.
-                                FileAry.Add(File_DirName & "\")
+                                ' An empty folder is stored with a trailing separator, so it becomes
+                                ' a folder entry in the zip.
+                                FileAry.Add(File_DirName & IO.Path.DirectorySeparatorChar)
                             Else
                                 FileAry.AddRange(IO.Directory.GetFiles(File_DirName))
                                 For Each s As String In IO.Directory.GetDirectories(File_DirName)
@@ -214,12 +214,12 @@ CloseProc:
         End Try
 
         Dim BaseDirName As String = BaseDirName_Get(System.IO.Path.GetDirectoryName(Yoyaku_Dir_FilePath_List(0)))
-        ' The trailing "\" lets the Replace strip the separator too, leaving relative entry names.
-        If BaseDirName.EndsWith("\") = False Then
+        ' The trailing separator lets the Replace strip it too, leaving relative entry names.
+        If BaseDirName.EndsWith(IO.Path.DirectorySeparatorChar) = False Then
             ' The ":" marker gets no separator, so the Replace below only drops the drive colon:
             ' C:\a\x.txt becomes C\a\x.txt.
             If BaseDirName <> ":" Then
-                BaseDirName &= "\"
+                BaseDirName &= IO.Path.DirectorySeparatorChar
             End If
         End If
         Using zipFile As IO.Stream = System.IO.File.Create(zipfilePath)
