@@ -39,7 +39,6 @@ Public Class Form2
             If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then
                 MessageBox.Show("二重起動はできません。", My.Application.Info.AssemblyName,
                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Me.Close()
                 End
             End If
 
