@@ -265,7 +265,7 @@ Public Class Form2
                                         ' gives 250000*1000\1250 = 200000 B/s.
                                         If (ret_Tick > 0) And (ret_Tick < 1000000) Then  '有り得ない時間差の場合の処理
                                             ret_byte = (ret_byte * 1000) \ ret_Tick   '【Byte/Sec】
-                                            If Display_Mode_Flg = 5 Then
+                                            If Display_Mode_Flg = 5 OrElse Goukei_Speed_Flg = 1 Then
                                                 ret_byte2 = (ret_byte2 * 1000) \ ret_Tick   '【Byte/Sec】
                                             End If
 
