@@ -54,6 +54,7 @@ Public Class frmIMGCustom
         Bar_Mozi_Color = Mozi_Color
         '画像を作り直す。（画像として読めないファイルの枠は、パスが消える）
         Custom_Gazou_Set()
+        CPU使用率監視.画像表示モード設定_Sub()
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
