@@ -3,8 +3,6 @@ Imports ネット回線速度監視ガジェット.My
 
 ''' <summary>起動と設定（回線監視.ini）</summary>
 Public Class StartAndSettingsTests
-    Private ReadOnly IniPath As String = Path.Combine(AppDir, "回線監視.ini")
-
     <Fact>
     Public Sub 初回起動で既定値の回線監視iniが作られ_閉じると位置とサイズが保存される()
         File.Delete(IniPath)
@@ -80,5 +78,64 @@ Public Class StartAndSettingsTests
                    Assert.Contains("HWND_TOPMOST_Flg=0", File.ReadAllText(IniPath))
                    MyProject.Forms.Form2.Dispose()
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub 動作設定の各項目が設定になり_閉じると回線監視iniに保存される()
+        File.Delete(IniPath)
+        UI.Run(Sub()
+                   Dim f = MyProject.Forms.Form2
+                   f.Show()
+                   ' 動作設定はモーダルなので、開いている間にタイマーで項目を変えて閉じる。
+                   Dim t As New Windows.Forms.Timer With {.Interval = 100}
+                   AddHandler t.Tick, Sub()
+                                          t.Stop()
+                                          Dim s = MyProject.Forms.frmSetting
+                                          s.numMinimumSpeed.Value = 50
+                                          s.numWaitSeconds.Value = 300
+                                          s.cmbPowerControl.SelectedIndex = 2
+                                          s.chkGoukei_Speed_Flg.Checked = True
+                                          s.rdoDisplay_Mode_Flg5.Checked = True
+                                          s.Close()
+                                      End Sub
+                   t.Start()
+                   f.動作設定ToolStripMenuItem.PerformClick()
+
+                   Assert.Equal(50, MinimumSpeed)
+                   Assert.Equal(300, WaitSeconds)
+                   Assert.Equal(2, cmbPowerControl_Flg)
+                   Assert.Equal(1, Goukei_Speed_Flg)
+                   Assert.Equal(5, Display_Mode_Flg)
+                   Assert.True(f.Timer1.Enabled)
+                   f.Close()
+               End Sub)
+        Dim ini = File.ReadAllText(IniPath)
+        Assert.Contains("MinimumSpeed=50", ini)
+        Assert.Contains("WaitSeconds=300", ini)
+        Assert.Contains("cmbPowerControl_Flg=2", ini)
+        Assert.Contains("Goukei_Speed_Flg=1", ini)
+        Assert.Contains("Display_Mode_Flg=5", ini)
+        File.Delete(IniPath)
+    End Sub
+
+    <Fact>
+    Public Sub ヘルプのファイルはexeの横にあり_無いファイルは警告して戻る()
+        Assert.True(File.Exists(Path.Combine(AppDir, "readme.txt")))
+        Assert.True(File.Exists(Path.Combine(AppDir, "ご利用者様向けの説明書.txt")))
+        Dim shown As String = Nothing
+        UI.Run(Sub()
+                   Dim t As New Windows.Forms.Timer With {.Interval = 100}
+                   AddHandler t.Tick, Sub()
+                                          Dim box = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).
+                                              FirstOrDefault(Function(frm) frm.Text.EndsWith("の喪失"))
+                                          If box Is Nothing Then Exit Sub
+                                          t.Stop()
+                                          shown = box.Text
+                                          box.Close()
+                                      End Sub
+                   t.Start()
+                   Help_File_txt_Open("無い.txt")
+               End Sub)
+        Assert.Equal("無い.txtの喪失", shown)
     End Sub
 End Class

@@ -6,6 +6,7 @@ Imports System.Threading
 ''' </summary>
 Friend Module UI
     Friend ReadOnly AppDir As String = Path.GetDirectoryName(GetType(Form2).Assembly.Location)
+    Friend ReadOnly IniPath As String = Path.Combine(AppDir, "回線監視.ini")
 
     Sub Run(body As Action)
         Dim err As Exception = Nothing
@@ -24,11 +25,12 @@ Friend Module UI
         If err IsNot Nothing Then Throw New Exception(err.ToString())
     End Sub
 
-    ''' <summary>条件が成り立つまで、最大10秒待つ。</summary>
-    Function WaitFor(cond As Func(Of Boolean)) As Boolean
+    ''' <summary>条件が成り立つまで、最大10秒待つ。pump なら、その間フォームのタイマーなどのメッセージを処理する。</summary>
+    Function WaitFor(cond As Func(Of Boolean), Optional pump As Boolean = False) As Boolean
         Dim sw = Stopwatch.StartNew()
         Do Until cond()
             If sw.ElapsedMilliseconds > 10000 Then Return False
+            If pump Then Windows.Forms.Application.DoEvents()
             Thread.Sleep(50)
         Loop
         Return True
