@@ -69,4 +69,33 @@ Public Class CustomImageTests
                End Sub)
         Display_ImgMode_Flg = 0
     End Sub
+
+    <Fact>
+    Public Sub 表示中の状態の枠をクリアしてOKすると_元の画像の表示で続く()
+        Dim dir = NewTempDir()
+        File.Delete(IniPath)
+        UI.Run(Sub()
+                   Dim f = MyProject.Forms.Form2
+                   f.Show()
+                   Custom_Gazou_Path(1) = 単色画像(dir, "下限未満.png", 100, 100, Color.Blue)
+                   Dim t As New Windows.Forms.Timer With {.Interval = 100}
+                   AddHandler t.Tick, Sub()
+                                          t.Stop()
+                                          MyProject.Forms.frmIMGCustom.btnGazouClear1.PerformClick()
+                                          MyProject.Forms.frmIMGCustom.btnOK.PerformClick()
+                                      End Sub
+                   t.Start()
+                   ' 開く前に表示中の状態2の枠の画像を出しておく。
+                   Custom_Gazou_Set()
+                   Display_ImgMode_Flg = 3
+                   Image_Control(2)
+                   f.カスタム設定ToolStripMenuItem.PerformClick()
+
+                   Assert.Null(Custom_Gazou(1))
+                   Assert.Equal(New Size(300, 312), f.PictureBox6.Image.Size)
+                   f.PictureBox6.Refresh()
+                   f.Close()
+               End Sub)
+        Display_ImgMode_Flg = 0
+    End Sub
 End Class
