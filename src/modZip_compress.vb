@@ -8,6 +8,10 @@ Module modZip_compress
     ''' </summary>
     Dim Sinko_Flg As Integer = 0
     Private FileAry As ArrayList = Nothing
+    ''' <summary>
+    ''' The worker's failure, shown by the form in place of the finish message.
+    ''' </summary>
+    Private zip_Error As Exception = Nothing
 
     Public desktop_path As String = System.Environment.GetFolderPath(
         System.Environment.SpecialFolder.DesktopDirectory)
@@ -30,18 +34,28 @@ Module modZip_compress
             Try
 
                 Sinko_Flg = 0
+                zip_Error = Nothing
 
-                Dim tre1 As New Threading.Thread(AddressOf zip_compress)
+                ' An exception on the worker thread would end the whole process, so it is kept
+                ' for the form to show.
+                Dim tre1 As New Threading.Thread(
+                    Sub()
+                        Try
+                            zip_compress()
+                        Catch ex As Exception
+                            zip_Error = ex
+                        End Try
+                    End Sub)
                 tre1.IsBackground = True
                 tre1.Start()
 
-                ' Gives the worker time to build FileAry, which the label reads.
+                ' Gives the worker time to build FileAry, which the label reads once it exists.
                 System.Threading.Thread.Sleep(500)
 
                 Do
                     System.Threading.Thread.Sleep(50)
 
-                    Form2.Label2.Text = "zip中 " + Sinko_Flg.ToString + "/" + FileAry.Count.ToString
+                    If FileAry IsNot Nothing Then Form2.Label2.Text = "zip中 " + Sinko_Flg.ToString + "/" + FileAry.Count.ToString
                     ' Keeps the form responsive while this thread waits for the worker.
                     System.Windows.Forms.Application.DoEvents()
                 Loop Until tre1.IsAlive = False
@@ -52,6 +66,13 @@ Module modZip_compress
 
                 If tre1 IsNot Nothing Then
                     tre1 = Nothing
+                End If
+
+                If zip_Error IsNot Nothing Then
+                    MessageBox.Show("圧縮エラーです" + System.Environment.NewLine + zip_Error.Message,
+                                    "エラーです",
+                                    MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    GoTo CloseProc
                 End If
 
                 Form2.Label2.Text = "圧縮終了 " & FileAry.Count & "個zipしました"
@@ -97,7 +118,7 @@ CloseProc:
         ' Cleanup runs on every path and re-enables the form for the next run.
         Yoyaku_Dir_FilePath_List = Nothing
 
-        FileAry.Clear()
+        If FileAry IsNot Nothing Then FileAry.Clear()
         FileAry = Nothing
 
         zipping_Flg = False
@@ -118,17 +139,15 @@ CloseProc:
         If DirName = "" Then
             Return ":"
         End If
-        ' Shrinks DirName toward a prefix shared with the collected paths, one folder per
-        ' mismatching path. With C:\a\b and C:\a\c\y.txt it becomes C:\a. An empty result returns
-        ' the marker ":".
+        ' Shrinks DirName one folder at a time until every collected path lies inside it. With
+        ' C:\a\b and C:\a\c\y.txt it becomes C:\a, and with C:\a\b and C:\a\bc\y.txt too. Paths on
+        ' another drive leave it empty, which returns the marker ":".
         For Each s In FileAry
-            For k As Integer = 1 To sNeme.Length - 1
-                If s.Substring(0, k) <> sNeme.Substring(0, k) Then
-                    sDirNeme = System.IO.Path.GetDirectoryName(sNeme)
-                    sNeme = sDirNeme
-                    Exit For
-                End If
-            Next
+            Do Until sNeme = "" OrElse s.StartsWith(
+                sNeme.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar, StringComparison.Ordinal)
+                sDirNeme = System.IO.Path.GetDirectoryName(sNeme)
+                sNeme = sDirNeme
+            Loop
         Next
 
         sAns = sNeme
@@ -209,7 +228,8 @@ CloseProc:
 
         Catch exA As Exception
 
-            ' If collecting files fails, no zip is written.
+            ' If collecting files fails, no zip is written and the form shows the error.
+            zip_Error = exA
             Exit Sub
         End Try
 
@@ -230,7 +250,8 @@ CloseProc:
                 Dim entry As System.IO.Compression.ZipArchiveEntry = Nothing
                 For Each file As String In FileAry
                     ' A file that fails is skipped, but the counter still advances so progress
-                    ' reaches the total.
+                    ' reaches the total. The file is opened before its entry is made, so one that
+                    ' cannot be read leaves no empty entry; an empty folder has nothing to read.
                     Try
                         Dim entryName As String = file
                         entryName = entryName.Replace(BaseDirName, "")
@@ -240,19 +261,21 @@ CloseProc:
 
                         entryName = FileNeme_Shift_JIS_Check(entryName)
 
-                        If chkOptimal_Checked_Flg = 1 Then
-                            entry = archive.CreateEntry(entryName,
-                                                        System.IO.Compression.CompressionLevel.Optimal)
-                        Else
-                            entry = archive.CreateEntry(entryName,
-                                                        System.IO.Compression.CompressionLevel.Fastest)
-                        End If
-                        entry.LastWriteTime =
-                                    System.IO.File.GetLastWriteTime(file)
+                        Using reader As IO.Stream = If(file.EndsWith(IO.Path.DirectorySeparatorChar),
+                                    IO.Stream.Null, IO.File.OpenRead(file))
+                            If chkOptimal_Checked_Flg = 1 Then
+                                entry = archive.CreateEntry(entryName,
+                                                            System.IO.Compression.CompressionLevel.Optimal)
+                            Else
+                                entry = archive.CreateEntry(entryName,
+                                                            System.IO.Compression.CompressionLevel.Fastest)
+                            End If
+                            entry.LastWriteTime =
+                                        System.IO.File.GetLastWriteTime(file)
 
-                        Using reader As IO.Stream = IO.File.OpenRead(file),
-                                    writer As IO.Stream = entry.Open()
-                            reader.CopyTo(writer)
+                            Using writer As IO.Stream = entry.Open()
+                                reader.CopyTo(writer)
+                            End Using
                         End Using
 
                         entry = Nothing

@@ -122,20 +122,7 @@ Public Class StartAndSettingsTests
     Public Sub ヘルプのファイルはexeの横にあり_無いファイルは警告して戻る()
         Assert.True(File.Exists(Path.Combine(AppDir, "readme.txt")))
         Assert.True(File.Exists(Path.Combine(AppDir, "ご利用者様向けの説明書.txt")))
-        Dim shown As String = Nothing
-        UI.Run(Sub()
-                   Dim t As New Windows.Forms.Timer With {.Interval = 100}
-                   AddHandler t.Tick, Sub()
-                                          Dim box = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).
-                                              FirstOrDefault(Function(frm) frm.Text.EndsWith("の喪失"))
-                                          If box Is Nothing Then Exit Sub
-                                          t.Stop()
-                                          shown = box.Text
-                                          box.Close()
-                                      End Sub
-                   t.Start()
-                   Help_File_txt_Open("無い.txt")
-               End Sub)
-        Assert.Equal("無い.txtの喪失", shown)
+        Assert.Equal("無い.txtの喪失", RunClosingBox(Function(frm) frm.Text.EndsWith("の喪失"),
+                                                   Sub() Help_File_txt_Open("無い.txt")))
     End Sub
 End Class

@@ -36,6 +36,32 @@ Friend Module UI
         Return True
     End Function
 
+    ''' <summary>
+    ''' body を Run で実行し、その間に開いた cond に合うフォーム（メッセージボックスなど）を閉じて、
+    ''' その題名を返す（開かなければ Nothing）。
+    ''' </summary>
+    Function RunClosingBox(cond As Func(Of Windows.Forms.Form, Boolean), body As Action) As String
+        Dim shown As String = Nothing
+        Run(Sub()
+                Dim t As New Windows.Forms.Timer With {.Interval = 100}
+                AddHandler t.Tick, Sub()
+                                       Dim box = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).FirstOrDefault(cond)
+                                       If box Is Nothing Then Exit Sub
+                                       t.Stop()
+                                       shown = box.Text
+                                       box.Close()
+                                   End Sub
+                t.Start()
+                Try
+                    body()
+                Finally
+                    '止めないと、スレッドが終わっても後のテストのフォームを閉じてしまう。
+                    t.Dispose()
+                End Try
+            End Sub)
+        Return shown
+    End Function
+
     ''' <summary>新しい空のフォルダを作って返す。</summary>
     Function NewTempDir() As String
         Dim d = Path.Combine(Path.GetTempPath(), "gadget_test_" & Guid.NewGuid().ToString("N"))
