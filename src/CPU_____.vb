@@ -10,9 +10,9 @@ Module CPU使用率監視
         Dim Cpu_Flg As Integer
 
         Try
-            Using PC = New System.Diagnostics.PerformanceCounter("Processor", "% Processor Time", "_Total")
-                Byte_Data = PC.NextValue
-            End Using
+            ' A counter's first sample is always 0, so one counter is kept across ticks.
+            Static PC As New System.Diagnostics.PerformanceCounter("Processor", "% Processor Time", "_Total")
+            Byte_Data = PC.NextValue
 
         Catch
             'アラート表示もしくはタイマー無効化(プリヴェンティブメンテナンスなど特殊な状況下では取得不能になる)

@@ -60,17 +60,17 @@ Public Class Form2
 
             Me.Left = Prog_Left
             ' A saved position more than 150 px off the top or left, or with less than 100 px
-            ' inside the working area, is reset to 100. Example: width 1920 and Left 1850 give
-            ' 1950 > 1920, so Left becomes 100.
+            ' inside the working area of its screen, is reset to 100. Example: right edge 1920 and
+            ' Left 1850 give 1950 > 1920, so Left becomes 100.
             If Me.Left < -150 Then
                 Me.Left = 100
-            ElseIf System.Windows.Forms.Screen.GetWorkingArea(Me).Width < (Me.Left + 100) Then
+            ElseIf System.Windows.Forms.Screen.GetWorkingArea(Me).Right < (Me.Left + 100) Then
                 Me.Left = 100
             End If
             Me.Top = Prog_Top
             If Me.Top < -150 Then
                 Me.Top = 100
-            ElseIf System.Windows.Forms.Screen.GetWorkingArea(Me).Height < (Me.Top + 100) Then
+            ElseIf System.Windows.Forms.Screen.GetWorkingArea(Me).Bottom < (Me.Top + 100) Then
                 Me.Top = 100
             End If
             ' Only the font face matters here. Display_Size_Sub sets the size for the chosen

@@ -93,7 +93,7 @@ Public Class frmSetting
 
         ' When the box is hidden, the stored flag is forced to 0, so the hidden option cannot stay
         ' on.
-        If Environment.OSVersion.Version.Major >= 6 AndAlso Environment.OSVersion.Version.Minor >= 2 Then
+        If Environment.OSVersion.Version >= New Version(6, 2) Then
             chkfrom_Command_Prompt_Run_Flg.Checked = (回線監視ini.from_Command_Prompt_Run_Flg <> 0)
         Else
             chkfrom_Command_Prompt_Run_Flg.Visible = False

@@ -23,25 +23,26 @@ Module modGazouCustom
 
         For index As Integer = 0 To Custom_Gazou_Path.Length - 1
             If Custom_Gazou_Path(index) <> "" Then
+                Dim tmpImg02 As Image = Nothing, img As Image = Nothing
                 Try
                     If System.IO.File.Exists(Custom_Gazou_Path(index)) = False Then GoTo Custom_Gazou_Set_skip
 
-                    Dim tmpImg02 As Image = Image.FromFile(Custom_Gazou_Path(index))
+                    tmpImg02 = Image.FromFile(Custom_Gazou_Path(index))
 
                     Dim width, height As Integer
 
                     ' Keeps the aspect ratio. A 488x300 picture becomes 244x150, and a 300x600
-                    ' picture becomes 127x254.
+                    ' picture becomes 127x254. The short side is at least 1 px.
                     If tmpImg02.Width >= tmpImg02.Height Then
                         width = Gazou_Max_Width
-                        height = (width * tmpImg02.Height) \ tmpImg02.Width
+                        height = Math.Max(1, (width * tmpImg02.Height) \ tmpImg02.Width)
 
                     Else
                         height = Gazou_Max_Height
-                        width = (height * tmpImg02.Width) \ tmpImg02.Height
+                        width = Math.Max(1, (height * tmpImg02.Width) \ tmpImg02.Height)
                     End If
 
-                    Dim img As Image = New Bitmap(width, height)
+                    img = New Bitmap(width, height)
 
                     Using g As Graphics = Graphics.FromImage(img)
                         g.SmoothingMode = SmoothingMode.HighQuality
@@ -66,7 +67,8 @@ Module modGazouCustom
                             g.DrawImage(img, x, y, img.Width, img.Height)
 
                             ' A clone is stored because tmpImg is disposed when its Using block
-                            ' ends.
+                            ' ends. The slot's earlier picture is released first.
+                            If Custom_Gazou(index) IsNot Nothing Then Custom_Gazou(index).Dispose()
                             Custom_Gazou(index) = CType(tmpImg.Clone, Image)
                             tmpImg.Dispose()
                             g.Dispose()
@@ -76,6 +78,9 @@ Module modGazouCustom
                     tmpImg02.Dispose()
                     img.Dispose()
                 Catch ex As Exception
+                    ' Releases the file and the scaled picture, which the lines above did not reach.
+                    If tmpImg02 IsNot Nothing Then tmpImg02.Dispose()
+                    If img IsNot Nothing Then img.Dispose()
                     GoTo Custom_Gazou_Set_skip
                 End Try
             Else
