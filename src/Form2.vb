@@ -499,14 +499,14 @@ L0:
         End If
     End Function
     '========================================================================================
-    Private Sub PictureBox1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs
+    Private Sub PictureBox6_DoubleClick(ByVal sender As Object, ByVal e As EventArgs
             ) Handles Label2.DoubleClick, PictureBox6.DoubleClick
         '===（閉じる）
         Me.Close()
         End
     End Sub
     '========================================================================================
-    Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As _
+    Private Sub PictureBox6_MouseDown(ByVal sender As Object, ByVal e As _
                 System.Windows.Forms.MouseEventArgs) Handles Label2.MouseDown, PictureBox6.MouseDown
         '===（表示エリア移動処理：下に表示するエリア限定）
         '一旦手動で動かしたら、整数の範囲内では戻らなくする。
@@ -532,7 +532,7 @@ L0:
         End If
     End Sub
 
-    Private Sub PictureBox2_MouseUp(ByVal sender As Object, ByVal e As _
+    Private Sub PictureBox6_MouseUp(ByVal sender As Object, ByVal e As _
                 System.Windows.Forms.MouseEventArgs) Handles Label2.MouseUp, PictureBox6.MouseUp
 
         If e.Button <> Windows.Forms.MouseButtons.Right Then
@@ -541,7 +541,7 @@ L0:
     End Sub
 
     Private Sub 閉じるToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 閉じるToolStripMenuItem.Click
-        PictureBox1_DoubleClick(Me, e)
+        PictureBox6_DoubleClick(Me, e)
     End Sub
 
     '========================================================================================
@@ -643,7 +643,7 @@ L0:
     End Sub
     '=========================================================================================
     '========================================================================================
-    Private Sub Form1_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
+    Private Sub Form2_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
         Try
             'ファイルのドロップならば
             If e.Data.GetDataPresent(DataFormats.FileDrop) Then
@@ -683,7 +683,7 @@ L0:
     End Sub
 
     '----------------------------------------------------------------------------------------
-    Private Sub Form1_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter
+    Private Sub Form2_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter
         Try
             'ファイルのドロップならば
             If e.Data.GetDataPresent(DataFormats.FileDrop) AndAlso Me.Enabled AndAlso

@@ -167,12 +167,12 @@ Module modTCPモニター用モジュール
         ' まず、バッファサイズを取得する  
         GetExtendedUdpTable(IntPtr.Zero, tableSize, True, ipVersion, UDP_TABLE_CLASS.UDP_TABLE_OWNER_PID, 0)
         ' UDP テーブルを取得するためのバッファを確保
-        Dim tcpTablePtr As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(tableSize)
+        Dim udpTablePtr As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(tableSize)
         Try
             ' UDP テーブルを取得する
-            If GetExtendedUdpTable(tcpTablePtr, tableSize, True, ipVersion, UDP_TABLE_CLASS.UDP_TABLE_OWNER_PID, 0) <> 0 Then Return connections
-            Dim tUdpTable As MIB_UDPTABLE_OWNER_PID = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(tcpTablePtr, GetType(MIB_UDPTABLE_OWNER_PID)), MIB_UDPTABLE_OWNER_PID)
-            Dim rowPtrUdp As IntPtr = CType((CLng(tcpTablePtr) + System.Runtime.InteropServices.Marshal.SizeOf(tUdpTable.dwNumEntries)), IntPtr)
+            If GetExtendedUdpTable(udpTablePtr, tableSize, True, ipVersion, UDP_TABLE_CLASS.UDP_TABLE_OWNER_PID, 0) <> 0 Then Return connections
+            Dim tUdpTable As MIB_UDPTABLE_OWNER_PID = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(udpTablePtr, GetType(MIB_UDPTABLE_OWNER_PID)), MIB_UDPTABLE_OWNER_PID)
+            Dim rowPtrUdp As IntPtr = CType((CLng(udpTablePtr) + System.Runtime.InteropServices.Marshal.SizeOf(tUdpTable.dwNumEntries)), IntPtr)
             ' 取得したテーブルから１行づつ読み取り、変換してリストに追加
             For i = 0 To CType(tUdpTable.dwNumEntries - 1, Integer)
                 Dim udpRow As MIB_UDPROW_OWNER_PID = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(rowPtrUdp, GetType(MIB_UDPROW_OWNER_PID)), MIB_UDPROW_OWNER_PID)
@@ -181,7 +181,7 @@ Module modTCPモニター用モジュール
             Next
         Finally
             ' メモリの解放
-            Runtime.InteropServices.Marshal.FreeHGlobal(tcpTablePtr)
+            Runtime.InteropServices.Marshal.FreeHGlobal(udpTablePtr)
         End Try
         Return connections
     End Function

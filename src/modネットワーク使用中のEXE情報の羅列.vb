@@ -191,11 +191,11 @@ Module modネットワーク使用中のEXE情報の羅列
                             Wav_PLayer.Play()
                         End If
                     Catch ex As Exception
-                        GoTo sing_RssReadFinFlg
+                        GoTo conet_Sound_Play
                     End Try
 
                 Else
-sing_RssReadFinFlg:
+conet_Sound_Play:
                     Sound_Play_Thread("conet")
                 End If
 
