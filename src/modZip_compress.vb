@@ -300,7 +300,7 @@ CloseProc:
         Dim shiftjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
         Dim bytes As Byte() = shiftjis.GetBytes(Motono_FileName)
         'テキスト変数をShift_JISに変換します
-        Motono_FileName = System.Text.Encoding.GetEncoding(932).GetString(bytes)
+        Motono_FileName = shiftjis.GetString(bytes)
 
         Dim InvalidChars() As Char = IO.Path.GetInvalidFileNameChars()
         For Each c As Char In InvalidChars
@@ -314,7 +314,7 @@ CloseProc:
             End If
         Next
 
-        FileNeme_Shift_JIS_Check = CType(Motono_FileName, String)
+        FileNeme_Shift_JIS_Check = Motono_FileName
 
 
 

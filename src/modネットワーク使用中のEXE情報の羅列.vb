@@ -236,7 +236,7 @@ conet_Sound_Play:
 
             ' Process.GetProcessById takes an Integer, so PIDs above Int32.MaxValue get the
             ' fallback name without a lookup.
-            If PID > 2147483647 Then
+            If PID > Integer.MaxValue Then
 
                 If ProcessName = "" Then
                     ' A process with no known name is shown as its PID. For example, PID 4 gives

@@ -216,7 +216,7 @@ Save_Start:
                 chkNewNetConnection_Flg = GetIni("Log_Data", "chkNewNetConnection_Flg", 0.ToString, ini_FileName)
 
                 bf_logText_FilePath = GetIni("Log_Data", "bf_logText_FilePath", "", ini_FileName)
-                NewNetConnection_Display_Time = CLng(GetIni("Log_Data", "NewNetConnection_Display_Time", 2000.ToString, ini_FileName))
+                NewNetConnection_Display_Time = GetIni("Log_Data", "NewNetConnection_Display_Time", 2000.ToString, ini_FileName)
 
             Catch ex As Exception
 
